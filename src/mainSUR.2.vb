@@ -16,11 +16,11 @@ Partial Public Class mainSUR
     ''' <summary>
     ''' Memory addresses, sent as hex through Hex() and also used as indexes into EEimage.
     ''' </summary>
-    Dim EE_DELAYS As Byte
-    Dim EE_CHANNELS As Byte
-    Dim EE_PandR As Byte
-    Dim EE_RCFREQ As Byte
-    Dim EE_RCTIME As Byte
+    Dim EE_DELAYS As Byte = &H13
+    Dim EE_CHANNELS As Byte = &H12
+    Dim EE_PandR As Byte = &H11
+    Dim EE_RCFREQ As Byte = &H10
+    Dim EE_RCTIME As Byte = &H1A
 
 #End Region
 

@@ -8,10 +8,10 @@ Partial Public Class mainSUR
     ''' </summary>
     Dim SURstatus As String                   'Serial port string
     ''' <summary>
-    ''' Only indices 1 to 10 are used, matching each channel's EEPROM address. Each entry holds the
+    ''' Only indices 1 to 15 are used, matching each channel's EEPROM address. Each entry holds the
     ''' raw stored byte, and the user sees Freq / 2 + 28, so a stored 25 shows as 40.5.
     ''' </summary>
-    Dim Freq() As Short                       '10 Channels in hertz - CHECKED
+    Dim Freq(15) As Short                     '15 Channels in hertz - CHECKED
     Dim SURpimin As Short                     'In units of 120uS - CHECKED
     Dim SURpimax As Short                     'In units of 2.5mS - CHECKED
     Dim SURagcc As Short                      'In units of 10mS (PWMAX = 100*AGCc+1)
@@ -22,17 +22,17 @@ Partial Public Class mainSUR
     ''' These hold EEPROM addresses. Each is sent as Hex(address) and also used as the index into
     ''' EEimage.
     ''' </summary>
-    Dim EE_PIMIN As Byte                      'locations in the EEPROM
-    Dim EE_PIMAX As Byte
-    Dim EE_AGCc As Byte
-    Dim EE_lowG As Byte
-    Dim EE_GAIN As Byte
-    Dim EE_FILTER As Byte
+    Dim EE_PIMIN As Byte = &H14               'locations in the EEPROM
+    Dim EE_PIMAX As Byte = &H15
+    Dim EE_AGCc As Byte = &H16
+    Dim EE_lowG As Byte = &H17
+    Dim EE_GAIN As Byte = &H18
+    Dim EE_FILTER As Byte = &H19
     ''' <summary>
     ''' This is indexed by EEPROM address and updated only after a successful read-back, so it
     ''' follows the device rather than what the user typed.
     ''' </summary>
-    Dim EEimage() As Short                    'Holds copy of EEPROM
+    Dim EEimage(&H1A) As Short                'Holds copy of EEPROM
 
     '*******************************************************************************************************************
     ' Program name:  mainSUR
