@@ -164,7 +164,9 @@ Public Class ConnectAndEditTests
         Click(window.ReadButton)
         Assert.Equal(&H2A, window.DataNumericUpDown.Value)
         window.Close()
-        Assert.Equal("42", Connected().GainLabel.Text)
+        window = Connected()
+        Assert.Equal("42", window.GainLabel.Text)
+        window.Close()
     End Sub
 
     <Fact>
@@ -173,8 +175,8 @@ Public Class ConnectAndEditTests
         window.Ch1Label.Text = "edited"
         Click(window.DebugOnButton)
         Assert.Equal("Debug", window.ToolStripStatusSUR.Text)
-        Dim started As Date = Now
-        Do While Not window.SURoutputText.Text.Contains("ch") AndAlso (Now - started).TotalSeconds < 3
+        Dim since As Date = Now
+        Do While Not window.SURoutputText.Text.Contains("ch") AndAlso (Now - since).TotalSeconds < 3
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop

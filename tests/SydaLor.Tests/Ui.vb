@@ -58,7 +58,7 @@ Module Ui
     ''' </summary>
     Function Answer(Of T As Form)(ByVal click As Action, ByVal reply As Action(Of T)) As T
         Dim answered As T = Nothing
-        Dim started As Date = Now
+        Dim since As Date = Now
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick,
             Sub()
@@ -70,7 +70,7 @@ Module Ui
                         Return
                     End If
                 Next
-                If (Now - started).TotalSeconds > 20 Then timer.Stop()
+                If (Now - since).TotalSeconds > 20 Then timer.Stop()
             End Sub
         timer.Start()
         click()
@@ -97,6 +97,40 @@ Module Ui
         Dim box As Form = Answer(Of Form)(click, Sub(b) Press(b, button))
         Assert.NotNull(box)
         Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+    End Function
+
+End Module
+
+''' <summary>
+''' Answers the folder and file dialogs of the File menu as a user does.
+''' </summary>
+Module FileDialogs
+
+    ''' <summary>Sets the project folder through File > Set Project Folder.</summary>
+    Sub ChooseFolder(ByVal window As mainSUR, ByVal folder As String)
+        Directory.CreateDirectory(folder)
+        Assert.NotNull(Answer(Of Form)(Sub() window.MenuItemSetFolder.PerformClick(),
+            Sub(dialog)
+                Dim browser As Object = dialog.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog)
+                DirectCast(browser, FolderBrowserDialog).SelectedPath = folder
+                Press(dialog, "OK")
+            End Sub))
+    End Sub
+
+    ''' <summary>Runs click and types fileName into the file dialog it opens, then presses button.</summary>
+    Sub ChooseFile(ByVal click As Action, ByVal fileName As String, ByVal button As String)
+        Assert.NotNull(Answer(Of Form)(click,
+            Sub(dialog)
+                dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = fileName
+                Press(dialog, button)
+            End Sub))
+    End Sub
+
+    ''' <summary>A new empty folder for one test's files.</summary>
+    Function NewFolder() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "sydalor-test-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
     End Function
 
 End Module
