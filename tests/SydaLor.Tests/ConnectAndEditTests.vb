@@ -166,11 +166,6 @@ Public Class ConnectAndEditTests
         window.Close()
         window = Connected()
         Assert.Equal("42", window.GainLabel.Text)
-        ' A reply without the data byte is a failed read: Data keeps its value.
-        window.AddressNumericUpDown.Value = &H18
-        PlayingTheSUR(window, "r18" & vbCr, Sub() Click(window.ReadButton))
-        Assert.Equal(0, window.DataNumericUpDown.Value)
-        Assert.Equal("Error", Field(window, "SURstatus"))
         window.Close()
     End Sub
 

@@ -55,7 +55,23 @@ Public Class MenuTests
         Dim window As mainSUR = Connected()
         Dim folder As String = NewFolder()
         ChooseFolder(window, folder)
-        PlayingTheSUR(window, "d3" & vbCr & StandInRecords(0) & vbCr, Sub() window.DownloadStripMenuItem.PerformClick())
+        Dim link As String = Path.Combine(folder, "tty")
+        Using socat As Process = Process.Start("socat", "pty,raw,echo=0,link=" & link & "a pty,raw,echo=0,link=" & link & "b")
+            Do Until File.Exists(link & "b")
+                Threading.Thread.Sleep(50)
+            Loop
+            Dim port As New IO.Ports.SerialPort(link & "a", 9600) With {.NewLine = vbCr, .ReadTimeout = 1000}
+            port.Open()
+            GetType(mainSUR).GetField("_serialPort", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(window, port)
+            Using sur As New FileStream(link & "b", FileMode.Open, FileAccess.ReadWrite)
+                Dim reply() As Byte = Text.Encoding.ASCII.GetBytes("d3" & vbCr & StandInRecords(0) & vbCr)
+                sur.Write(reply, 0, reply.Length)
+                sur.Flush()
+                window.DownloadStripMenuItem.PerformClick()
+            End Using
+            port.Close()
+            socat.Kill()
+        End Using
         Assert.Equal("Error", window.ToolStripStatusSUR.Text)
         Assert.Empty(Directory.GetFiles(folder, "0042_*"))
         window.Close()

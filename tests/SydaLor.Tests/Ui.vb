@@ -99,30 +99,6 @@ Module Ui
         Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
     End Function
 
-    ''' <summary>
-    ''' Joins the window to a pseudo-terminal on which the test plays the SUR: sends the window
-    ''' lines, runs click, then closes that link.
-    ''' </summary>
-    Sub PlayingTheSUR(ByVal window As mainSUR, ByVal lines As String, ByVal click As Action)
-        Dim link As String = Path.Combine(NewFolder(), "tty")
-        Using socat As Process = Process.Start("socat", "pty,raw,echo=0,link=" & link & "a pty,raw,echo=0,link=" & link & "b")
-            Do Until File.Exists(link & "b")
-                Threading.Thread.Sleep(50)
-            Loop
-            Dim port As New IO.Ports.SerialPort(link & "a", 9600) With {.NewLine = vbCr, .ReadTimeout = 1000}
-            port.Open()
-            GetType(mainSUR).GetField("_serialPort", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(window, port)
-            Using sur As New FileStream(link & "b", FileMode.Open, FileAccess.ReadWrite)
-                Dim reply() As Byte = Text.Encoding.ASCII.GetBytes(lines)
-                sur.Write(reply, 0, reply.Length)
-                sur.Flush()
-                click()
-            End Using
-            port.Close()
-            socat.Kill()
-        End Using
-    End Sub
-
 End Module
 
 ''' <summary>
