@@ -6,12 +6,12 @@ Partial Public Class mainSUR
 
 #Region "Declaration"
 
-    Dim SURp_r As Int16 ' Pressure and Release
+    Dim SURp_r As Int16 ' Ping/Response
     Dim SURchannels As Int16 ' Number of Active Channels
-    Dim SURscDelay As Int16 ' Secondary Delay
+    Dim SURscDelay As Int16 ' Scan Delay
     Dim SURchDelay As Int16 ' Channel Delay
-    Dim SURrcfq As Int16 ' RC Frequency
-    Dim SURrctm As Int16 ' RC Time
+    Dim SURrcfq As Int16 ' Rcode Frequency
+    Dim SURrctm As Int16 ' Rcode listening time
 
     ''' <summary>
     ''' Memory addresses, sent as hex through Hex() and also used as indexes into EEimage.
@@ -203,7 +203,7 @@ Partial Public Class mainSUR
     End Sub
 
     ''' <summary>
-    ''' Pressure and release has only two stored states: "ff" for Off, and "40" for any other
+    ''' Ping/Response has only two stored states: "ff" for Off, and "40" for any other
     ''' choice.
     ''' </summary>
     Private Sub P_RLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P_RLabel.Click
@@ -322,8 +322,8 @@ Partial Public Class mainSUR
     End Sub
 
     ''' <summary>
-    ''' Both delays share one byte: the channel delay code goes in the high nibble and the secondary
-    ''' delay code in the low nibble. Either label opens the same dialog and rewrites both.
+    ''' Both delays share one byte: the channel delay code goes in the high nibble and the scan delay
+    ''' code in the low nibble. Either label opens the same dialog and rewrites both.
     ''' </summary>
     Private Sub ChDelayLabel_Click(ByVal sender As System.Object, _
             ByVal e As System.EventArgs) Handles ChDelayLabel.Click
@@ -360,7 +360,7 @@ Partial Public Class mainSUR
                 If CDbl(temp) > 179 Then
                     temp = CStr(15)
                 End If
-                ' The secondary delay is quantized with the same table as the channel delay.
+                ' The scan delay is quantized with the same table as the channel delay.
                 Dim temp2 As String = CStr(Int(DelaysDialog.ScDelayNumericUpDown.Value))
                 If CDbl(temp2) > 10 And CDbl(temp2) < 15 Then
                     temp2 = CStr(10)
@@ -384,7 +384,7 @@ Partial Public Class mainSUR
 
                 Me.Cursor = Cursors.WaitCursor
                 ' Each code is 0 to 15, so it becomes one hex digit. For example, a channel delay
-                ' of 20 (code 11, "B") and a secondary delay of 5 ("5") are written as "B5".
+                ' of 20 (code 11, "B") and a scan delay of 5 ("5") are written as "B5".
                 WriteEE(Hex(EE_DELAYS), Hex(temp) + Hex(temp2))
                 If SURstatus <> "Error" Then
                     ' Skipped after a failed write. The status check below then also skips

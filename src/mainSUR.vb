@@ -11,9 +11,9 @@ Partial Public Class mainSUR
     ''' Only indices 1 to 15 are used, matching each channel's EEPROM address. Each entry holds the
     ''' raw stored byte, and the user sees Freq / 2 + 28, so a stored 25 shows as 40.5.
     ''' </summary>
-    Dim Freq(15) As Short                     '15 Channels in hertz - CHECKED
-    Dim SURpimin As Short                     'In units of 120uS - CHECKED
-    Dim SURpimax As Short                     'In units of 2.5mS - CHECKED
+    Dim Freq(15) As Short                     '15 Channels, frequency codes
+    Dim SURpimin As Short                     'In units of 120uS
+    Dim SURpimax As Short                     'In units of 2.5mS
     Dim SURagcc As Short                      'In units of 10mS (PWMAX = 100*AGCc+1)
     Dim SURlowg As Short                      'In units of 10mS (PWMAX = 100*AGCc+1)
     Dim SURgain As Short
