@@ -1,5 +1,6 @@
 ''' <summary>
-''' Jobs 1 to 9, through mainSUR and the SUR stand-in, and the rules they rest on.
+''' Start, connect, the setting edits, raw EEPROM read and write and debug output, through
+''' mainSUR and the SUR stand-in, and the rules they rest on.
 ''' </summary>
 Public Class ConnectAndEditTests
 

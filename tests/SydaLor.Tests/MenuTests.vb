@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 10 to 20, the picture and the menus, through mainSUR and the SUR stand-in, and the rules
+''' The picture and the menus, through mainSUR and the SUR stand-in, and the rules
 ''' they rest on. They run after ConnectAndEditTests and in name order, so Erase comes after the
 ''' downloads.
 ''' </summary>
@@ -128,7 +128,7 @@ Public Class MenuTests
     End Sub
 
     <Fact>
-    Public Sub MenuJobsAreRefusedWhileNotConnected()
+    Public Sub MenuItemsAreRefusedWhileNotConnected()
         Dim window As mainSUR = Started()
         For Each item As ToolStripMenuItem In {window.DownloadStripMenuItem, window.hsDownloadMenuItem, window.SaveToolStripMenuItem, window.OpenToolStripMenuItem,
                                                window.SetSURTimeToolStripMenuItem, window.ZuluToolStripMenuItem, window.SUReraseStripMenuItem, window.RestoreFactoryDefaultsToolStripMenuItem}
