@@ -329,6 +329,7 @@ Partial Public Class mainSUR
             ByVal e As System.EventArgs) Handles ChDelayLabel.Click
 
         Dim DelaysDialog As New DelaysDialog
+        Dim reply As String = ""
 
         'The following code is to limit the resolution of delay values as described in the SUR
         'user manual
@@ -341,62 +342,62 @@ Partial Public Class mainSUR
                 ' 45-59 to 13, 60-179 to 14, and 180 or more to 15. Values 0 to 10 pass through
                 ' unchanged. The checks must stay in ascending order; if the 11-14 check ran last,
                 ' codes 11 to 14 would be remapped to 10.
-                Dim temp As String = CStr(Int(DelaysDialog.ChDelayNumericUpDown.Value))
-                If CDbl(temp) > 10 And CDbl(temp) < 15 Then
-                    temp = CStr(10)
+                Dim chDelayCode As Integer = CInt(Int(DelaysDialog.ChDelayNumericUpDown.Value))
+                If chDelayCode > 10 And chDelayCode < 15 Then
+                    chDelayCode = 10
                 End If
-                If CDbl(temp) > 14 And CDbl(temp) < 30 Then
-                    temp = CStr(11)
+                If chDelayCode > 14 And chDelayCode < 30 Then
+                    chDelayCode = 11
                 End If
-                If CDbl(temp) > 29 And CDbl(temp) < 45 Then
-                    temp = CStr(12)
+                If chDelayCode > 29 And chDelayCode < 45 Then
+                    chDelayCode = 12
                 End If
-                If CDbl(temp) > 44 And CDbl(temp) < 60 Then
-                    temp = CStr(13)
+                If chDelayCode > 44 And chDelayCode < 60 Then
+                    chDelayCode = 13
                 End If
-                If CDbl(temp) > 59 And CDbl(temp) < 180 Then
-                    temp = CStr(14)
+                If chDelayCode > 59 And chDelayCode < 180 Then
+                    chDelayCode = 14
                 End If
-                If CDbl(temp) > 179 Then
-                    temp = CStr(15)
+                If chDelayCode > 179 Then
+                    chDelayCode = 15
                 End If
                 ' The scan delay is quantized with the same table as the channel delay.
-                Dim temp2 As String = CStr(Int(DelaysDialog.ScDelayNumericUpDown.Value))
-                If CDbl(temp2) > 10 And CDbl(temp2) < 15 Then
-                    temp2 = CStr(10)
+                Dim scDelayCode As Integer = CInt(Int(DelaysDialog.ScDelayNumericUpDown.Value))
+                If scDelayCode > 10 And scDelayCode < 15 Then
+                    scDelayCode = 10
                 End If
-                If CDbl(temp2) > 14 And CDbl(temp2) < 30 Then
-                    temp2 = CStr(11)
+                If scDelayCode > 14 And scDelayCode < 30 Then
+                    scDelayCode = 11
                 End If
-                If CDbl(temp2) > 29 And CDbl(temp2) < 45 Then
-                    temp2 = CStr(12)
+                If scDelayCode > 29 And scDelayCode < 45 Then
+                    scDelayCode = 12
                 End If
-                If CDbl(temp2) > 44 And CDbl(temp2) < 60 Then
-                    temp2 = CStr(13)
+                If scDelayCode > 44 And scDelayCode < 60 Then
+                    scDelayCode = 13
                 End If
-                If CDbl(temp2) > 59 And CDbl(temp2) < 180 Then
-                    temp2 = CStr(14)
+                If scDelayCode > 59 And scDelayCode < 180 Then
+                    scDelayCode = 14
                 End If
-                If CDbl(temp2) > 179 Then
-                    temp2 = CStr(15)
+                If scDelayCode > 179 Then
+                    scDelayCode = 15
                 End If
                 'end of the code added for delay fix
 
                 Me.Cursor = Cursors.WaitCursor
                 ' Each code is 0 to 15, so it becomes one hex digit. For example, a channel delay
                 ' of 20 (code 11, "B") and a scan delay of 5 ("5") are written as "B5".
-                WriteEE(Hex(EE_DELAYS), Hex(temp) + Hex(temp2))
+                WriteEE(Hex(EE_DELAYS), Hex(chDelayCode) + Hex(scDelayCode))
                 If SURstatus <> "Error" Then
                     ' Skipped after a failed write. The status check below then also skips
                     ' parsing.
-                    temp = ReadEE(Hex(EE_DELAYS))
+                    reply = ReadEE(Hex(EE_DELAYS))
                 End If
                 If SURstatus <> "Error" Then
-                    SURoutputText.Text = temp
+                    SURoutputText.Text = reply
 
                     ' Only the combined byte is stored. UpdateLabels then refreshes the display
                     ' from the stored state.
-                    EEimage(EE_DELAYS) = Convert.ToInt16(Mid(temp, 4, 2), 16)
+                    EEimage(EE_DELAYS) = Convert.ToInt16(Mid(reply, 4, 2), 16)
                     UpdateLabels()
                 End If
             End If
@@ -415,6 +416,7 @@ Partial Public Class mainSUR
             ByVal e As System.EventArgs) Handles ScDelayLabel.Click
 
         Dim DelaysDialog As New DelaysDialog
+        Dim reply As String = ""
 
         'The following code is to limit the resolution of delay values as described in the SUR
         'user manual
@@ -423,55 +425,55 @@ Partial Public Class mainSUR
             DelaysDialog.ScDelayNumericUpDown.Value = SURscDelay
             DelaysDialog.ShowDialog()
             If DelaysDialog.DialogResult = Windows.Forms.DialogResult.OK Then
-                Dim temp As String = CStr(Int(DelaysDialog.ChDelayNumericUpDown.Value))
-                If CDbl(temp) > 10 And CDbl(temp) < 15 Then
-                    temp = CStr(10)
+                Dim chDelayCode As Integer = CInt(Int(DelaysDialog.ChDelayNumericUpDown.Value))
+                If chDelayCode > 10 And chDelayCode < 15 Then
+                    chDelayCode = 10
                 End If
-                If CDbl(temp) > 14 And CDbl(temp) < 30 Then
-                    temp = CStr(11)
+                If chDelayCode > 14 And chDelayCode < 30 Then
+                    chDelayCode = 11
                 End If
-                If CDbl(temp) > 29 And CDbl(temp) < 45 Then
-                    temp = CStr(12)
+                If chDelayCode > 29 And chDelayCode < 45 Then
+                    chDelayCode = 12
                 End If
-                If CDbl(temp) > 44 And CDbl(temp) < 60 Then
-                    temp = CStr(13)
+                If chDelayCode > 44 And chDelayCode < 60 Then
+                    chDelayCode = 13
                 End If
-                If CDbl(temp) > 59 And CDbl(temp) < 180 Then
-                    temp = CStr(14)
+                If chDelayCode > 59 And chDelayCode < 180 Then
+                    chDelayCode = 14
                 End If
-                If CDbl(temp) > 179 Then
-                    temp = CStr(15)
+                If chDelayCode > 179 Then
+                    chDelayCode = 15
                 End If
-                Dim temp2 As String = CStr(Int(DelaysDialog.ScDelayNumericUpDown.Value))
-                If CDbl(temp2) > 10 And CDbl(temp2) < 15 Then
-                    temp2 = CStr(10)
+                Dim scDelayCode As Integer = CInt(Int(DelaysDialog.ScDelayNumericUpDown.Value))
+                If scDelayCode > 10 And scDelayCode < 15 Then
+                    scDelayCode = 10
                 End If
-                If CDbl(temp2) > 14 And CDbl(temp2) < 30 Then
-                    temp2 = CStr(11)
+                If scDelayCode > 14 And scDelayCode < 30 Then
+                    scDelayCode = 11
                 End If
-                If CDbl(temp2) > 29 And CDbl(temp2) < 45 Then
-                    temp2 = CStr(12)
+                If scDelayCode > 29 And scDelayCode < 45 Then
+                    scDelayCode = 12
                 End If
-                If CDbl(temp2) > 44 And CDbl(temp2) < 60 Then
-                    temp2 = CStr(13)
+                If scDelayCode > 44 And scDelayCode < 60 Then
+                    scDelayCode = 13
                 End If
-                If CDbl(temp2) > 59 And CDbl(temp2) < 180 Then
-                    temp2 = CStr(14)
+                If scDelayCode > 59 And scDelayCode < 180 Then
+                    scDelayCode = 14
                 End If
-                If CDbl(temp2) > 179 Then
-                    temp2 = CStr(15)
+                If scDelayCode > 179 Then
+                    scDelayCode = 15
                 End If
                 'end of the code added for delay fix
 
                 Me.Cursor = Cursors.WaitCursor
-                WriteEE(Hex(EE_DELAYS), Hex(temp) + Hex(temp2))
+                WriteEE(Hex(EE_DELAYS), Hex(chDelayCode) + Hex(scDelayCode))
                 If SURstatus <> "Error" Then
-                    temp = ReadEE(Hex(EE_DELAYS))
+                    reply = ReadEE(Hex(EE_DELAYS))
                 End If
                 If SURstatus <> "Error" Then
-                    SURoutputText.Text = temp
+                    SURoutputText.Text = reply
 
-                    EEimage(EE_DELAYS) = Convert.ToInt16(Mid(temp, 4, 2), 16)
+                    EEimage(EE_DELAYS) = Convert.ToInt16(Mid(reply, 4, 2), 16)
                     UpdateLabels()
                 End If
             End If
