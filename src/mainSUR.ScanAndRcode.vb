@@ -40,22 +40,22 @@ Partial Public Class mainSUR
             If ChDialog.DialogResult = Windows.Forms.DialogResult.OK Then
                 ' Int truncates, so 28.3 gives 0.6 and is sent as 0. The result is two hex digits
                 ' only while the value stays between 28 and 155.5.
-                Dim temp As String = Hex(Int((ChDialog.ChNumericUpDown.Value - 28) * 2))
+                Dim value As String = Hex(Int((ChDialog.ChNumericUpDown.Value - 28) * 2))
                 ' Pads values below 16 to two digits, so 5 is sent as "05".
-                If Len(temp) = 1 Then
-                    temp = "0" & temp
+                If Len(value) = 1 Then
+                    value = "0" & value
                 End If
                 Me.Cursor = Cursors.WaitCursor
-                WriteEE("0b", temp)
+                WriteEE("0b", value)
                 ' A failed write skips the read-back, and the label keeps the last confirmed
                 ' value.
                 If SURstatus <> "Error" Then
-                    temp = ReadEE("0b")
-                    SURoutputText.Text = temp
+                    value = ReadEE("0b")
+                    SURoutputText.Text = value
                     If SURstatus <> "Error" Then
                         ' Characters 4 and 5 of the ReadEE reply hold the byte in hex. Two hex
                         ' digits (00 to FF) always fit in Int16.
-                        Freq(11) = Convert.ToInt16(Mid(temp, 4, 2), 16)
+                        Freq(11) = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(11) = Freq(11)
                         Ch11Label.Text = (Str(Freq(11) / 2 + 28))
                     End If
@@ -79,17 +79,17 @@ Partial Public Class mainSUR
             ChDialog.ChNumericUpDown.Value = CDec(Freq(12) / 2 + 28)
             ChDialog.ShowDialog()
             If ChDialog.DialogResult = Windows.Forms.DialogResult.OK Then
-                Dim temp As String = Hex(Int((ChDialog.ChNumericUpDown.Value - 28) * 2))
-                If Len(temp) = 1 Then
-                    temp = "0" & temp
+                Dim value As String = Hex(Int((ChDialog.ChNumericUpDown.Value - 28) * 2))
+                If Len(value) = 1 Then
+                    value = "0" & value
                 End If
                 Me.Cursor = Cursors.WaitCursor
-                WriteEE("0c", temp)
+                WriteEE("0c", value)
                 If SURstatus <> "Error" Then
-                    temp = ReadEE("0c")
-                    SURoutputText.Text = temp
+                    value = ReadEE("0c")
+                    SURoutputText.Text = value
                     If SURstatus <> "Error" Then
-                        Freq(12) = Convert.ToInt16(Mid(temp, 4, 2), 16)
+                        Freq(12) = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(12) = Freq(12)
                         Ch12Label.Text = (Str(Freq(12) / 2 + 28))
                     End If
@@ -112,17 +112,17 @@ Partial Public Class mainSUR
             ChDialog.ChNumericUpDown.Value = CDec(Freq(13) / 2 + 28)
             ChDialog.ShowDialog()
             If ChDialog.DialogResult = Windows.Forms.DialogResult.OK Then
-                Dim temp As String = Hex(Int((ChDialog.ChNumericUpDown.Value - 28) * 2))
-                If Len(temp) = 1 Then
-                    temp = "0" & temp
+                Dim value As String = Hex(Int((ChDialog.ChNumericUpDown.Value - 28) * 2))
+                If Len(value) = 1 Then
+                    value = "0" & value
                 End If
                 Me.Cursor = Cursors.WaitCursor
-                WriteEE("0d", temp)
+                WriteEE("0d", value)
                 If SURstatus <> "Error" Then
-                    temp = ReadEE("0d")
-                    SURoutputText.Text = temp
+                    value = ReadEE("0d")
+                    SURoutputText.Text = value
                     If SURstatus <> "Error" Then
-                        Freq(13) = Convert.ToInt16(Mid(temp, 4, 2), 16)
+                        Freq(13) = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(13) = Freq(13)
                         Ch13Label.Text = (Str(Freq(13) / 2 + 28))
                     End If
@@ -145,17 +145,17 @@ Partial Public Class mainSUR
             ChDialog.ChNumericUpDown.Value = CDec(Freq(14) / 2 + 28)
             ChDialog.ShowDialog()
             If ChDialog.DialogResult = Windows.Forms.DialogResult.OK Then
-                Dim temp As String = Hex(Int((ChDialog.ChNumericUpDown.Value - 28) * 2))
-                If Len(temp) = 1 Then
-                    temp = "0" & temp
+                Dim value As String = Hex(Int((ChDialog.ChNumericUpDown.Value - 28) * 2))
+                If Len(value) = 1 Then
+                    value = "0" & value
                 End If
                 Me.Cursor = Cursors.WaitCursor
-                WriteEE("0e", temp)
+                WriteEE("0e", value)
                 If SURstatus <> "Error" Then
-                    temp = ReadEE("0e")
-                    SURoutputText.Text = temp
+                    value = ReadEE("0e")
+                    SURoutputText.Text = value
                     If SURstatus <> "Error" Then
-                        Freq(14) = Convert.ToInt16(Mid(temp, 4, 2), 16)
+                        Freq(14) = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(14) = Freq(14)
                         Ch14Label.Text = (Str(Freq(14) / 2 + 28))
                     End If
@@ -178,17 +178,17 @@ Partial Public Class mainSUR
             ChDialog.ChNumericUpDown.Value = CDec(Freq(15) / 2 + 28)
             ChDialog.ShowDialog()
             If ChDialog.DialogResult = Windows.Forms.DialogResult.OK Then
-                Dim temp As String = Hex(Int((ChDialog.ChNumericUpDown.Value - 28) * 2))
-                If Len(temp) = 1 Then
-                    temp = "0" & temp
+                Dim value As String = Hex(Int((ChDialog.ChNumericUpDown.Value - 28) * 2))
+                If Len(value) = 1 Then
+                    value = "0" & value
                 End If
                 Me.Cursor = Cursors.WaitCursor
-                WriteEE("0f", temp)
+                WriteEE("0f", value)
                 If SURstatus <> "Error" Then
-                    temp = ReadEE("0f")
-                    SURoutputText.Text = temp
+                    value = ReadEE("0f")
+                    SURoutputText.Text = value
                     If SURstatus <> "Error" Then
-                        Freq(15) = Convert.ToInt16(Mid(temp, 4, 2), 16)
+                        Freq(15) = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(15) = Freq(15)
                         Ch15Label.Text = (Str(Freq(15) / 2 + 28))
                     End If
@@ -259,17 +259,17 @@ Partial Public Class mainSUR
             ChDialog.ChNumericUpDown.Value = CDec(SURrcfq / 2 + 28)
             ChDialog.ShowDialog()
             If ChDialog.DialogResult = Windows.Forms.DialogResult.OK Then
-                Dim temp As String = Hex(Int((ChDialog.ChNumericUpDown.Value - 28) * 2))
-                If Len(temp) = 1 Then
-                    temp = "0" & temp
+                Dim value As String = Hex(Int((ChDialog.ChNumericUpDown.Value - 28) * 2))
+                If Len(value) = 1 Then
+                    value = "0" & value
                 End If
                 Me.Cursor = Cursors.WaitCursor
-                WriteEE("10", temp)
+                WriteEE("10", value)
                 If SURstatus <> "Error" Then
-                    temp = ReadEE("10")
-                    SURoutputText.Text = temp
+                    value = ReadEE("10")
+                    SURoutputText.Text = value
                     If SURstatus <> "Error" Then
-                        SURrcfq = Convert.ToInt16(Mid(temp, 4, 2), 16)
+                        SURrcfq = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(EE_RCFREQ) = SURrcfq
                         RCFreqLabel.Text = (Str(SURrcfq / 2 + 28))
                     End If
@@ -296,18 +296,18 @@ Partial Public Class mainSUR
             If NumOfChDialog.DialogResult = Windows.Forms.DialogResult.OK Then
                 ' Counts above 15 give two or more hex digits and are clamped to "f". The leading
                 ' "0" then makes a two-digit byte, for example 7 becomes "07" and 20 becomes "0f".
-                Dim temp As String = Hex(Int(NumOfChDialog.NumChNumericUpDown.Value))
-                If Len(temp) > 1 Then
-                    temp = "f"
+                Dim value As String = Hex(Int(NumOfChDialog.NumChNumericUpDown.Value))
+                If Len(value) > 1 Then
+                    value = "f"
                 End If
-                temp = "0" + temp
+                value = "0" + value
                 Me.Cursor = Cursors.WaitCursor
-                WriteEE(Hex(EE_CHANNELS), temp)
+                WriteEE(Hex(EE_CHANNELS), value)
                 If SURstatus <> "Error" Then
-                    temp = ReadEE(Hex(EE_CHANNELS))
-                    SURoutputText.Text = temp
+                    value = ReadEE(Hex(EE_CHANNELS))
+                    SURoutputText.Text = value
                     If SURstatus <> "Error" Then
-                        SURchannels = Convert.ToInt16(Mid(temp, 4, 2), 16)
+                        SURchannels = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(EE_CHANNELS) = SURchannels
                         NumberOfChLabel.Text = CStr(SURchannels)
                     End If
@@ -498,17 +498,17 @@ Partial Public Class mainSUR
             RClistenDialog.ShowDialog()
             If RClistenDialog.DialogResult = Windows.Forms.DialogResult.OK Then
                 ' Int truncates fractions, and values below 16 are padded, so 9 is sent as "09".
-                Dim temp As String = Hex(Int(RClistenDialog.RClistenNumericUpDown.Value))
-                If Len(temp) = 1 Then
-                    temp = "0" & temp
+                Dim value As String = Hex(Int(RClistenDialog.RClistenNumericUpDown.Value))
+                If Len(value) = 1 Then
+                    value = "0" & value
                 End If
                 Me.Cursor = Cursors.WaitCursor
-                WriteEE(Hex(EE_RCTIME), temp)
+                WriteEE(Hex(EE_RCTIME), value)
                 If SURstatus <> "Error" Then
-                    temp = ReadEE(Hex(EE_RCTIME))
-                    SURoutputText.Text = temp
+                    value = ReadEE(Hex(EE_RCTIME))
+                    SURoutputText.Text = value
                     If SURstatus <> "Error" Then
-                        SURrctm = Convert.ToInt16(Mid(temp, 4, 2), 16)
+                        SURrctm = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(EE_RCTIME) = SURrctm
                         RClistenLabel.Text = CStr(SURrctm)
                     End If
