@@ -57,7 +57,7 @@ Partial Public Class mainSUR
                         ' digits (00 to FF) always fit in Int16.
                         Freq(11) = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(11) = Freq(11)
-                        Ch11Label.Text = (Str(Freq(11) / 2 + 28))
+                        Ch11Label.Text = Str(Freq(11) / 2 + 28)
                     End If
                 End If
             End If
@@ -91,7 +91,7 @@ Partial Public Class mainSUR
                     If SURstatus <> "Error" Then
                         Freq(12) = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(12) = Freq(12)
-                        Ch12Label.Text = (Str(Freq(12) / 2 + 28))
+                        Ch12Label.Text = Str(Freq(12) / 2 + 28)
                     End If
                 End If
             End If
@@ -124,7 +124,7 @@ Partial Public Class mainSUR
                     If SURstatus <> "Error" Then
                         Freq(13) = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(13) = Freq(13)
-                        Ch13Label.Text = (Str(Freq(13) / 2 + 28))
+                        Ch13Label.Text = Str(Freq(13) / 2 + 28)
                     End If
                 End If
             End If
@@ -157,7 +157,7 @@ Partial Public Class mainSUR
                     If SURstatus <> "Error" Then
                         Freq(14) = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(14) = Freq(14)
-                        Ch14Label.Text = (Str(Freq(14) / 2 + 28))
+                        Ch14Label.Text = Str(Freq(14) / 2 + 28)
                     End If
                 End If
             End If
@@ -190,7 +190,7 @@ Partial Public Class mainSUR
                     If SURstatus <> "Error" Then
                         Freq(15) = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(15) = Freq(15)
-                        Ch15Label.Text = (Str(Freq(15) / 2 + 28))
+                        Ch15Label.Text = Str(Freq(15) / 2 + 28)
                     End If
                 End If
             End If
@@ -237,7 +237,7 @@ Partial Public Class mainSUR
                         If SURp_r = 255 Then
                             P_RLabel.Text = "Off"
                         Else
-                            P_RLabel.Text = (Str(SURp_r / 2 + 28))
+                            P_RLabel.Text = Str(SURp_r / 2 + 28)
                         End If
                     End If
                 End If
@@ -271,7 +271,7 @@ Partial Public Class mainSUR
                     If SURstatus <> "Error" Then
                         SURrcfq = Convert.ToInt16(Mid(value, 4, 2), 16)
                         EEimage(EE_RCFREQ) = SURrcfq
-                        RCFreqLabel.Text = (Str(SURrcfq / 2 + 28))
+                        RCFreqLabel.Text = Str(SURrcfq / 2 + 28)
                     End If
                 End If
             End If
