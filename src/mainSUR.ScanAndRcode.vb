@@ -264,9 +264,9 @@ Partial Public Class mainSUR
                     value = "0" & value
                 End If
                 Me.Cursor = Cursors.WaitCursor
-                WriteEE("10", value)
+                WriteEE(Hex(EE_RCFREQ), value)
                 If SURstatus <> "Error" Then
-                    value = ReadEE("10")
+                    value = ReadEE(Hex(EE_RCFREQ))
                     SURoutputText.Text = value
                     If SURstatus <> "Error" Then
                         SURrcfq = Convert.ToInt16(Mid(value, 4, 2), 16)
