@@ -6,7 +6,7 @@ Partial Public Class mainSUR
     ''' write the new byte as two hex digits, read it back, and only then update the cache, EEimage
     ''' and the label from the reply.
     ''' </summary>
-    Dim SURstatus As String                   'Serial port string
+    Dim SURstatus As String                   'Link status: Not Connected, Connected, Debug or Error
     ''' <summary>
     ''' Only indices 1 to 15 are used, matching each channel's EEPROM address. Each entry holds the
     ''' raw stored byte, and the user sees Freq / 2 + 28, so a stored 25 shows as 40.5.
